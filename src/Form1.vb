@@ -883,7 +883,6 @@ Public Class Form1
     ''' are disabled.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        GroupBox1.Enabled = True
         GroupBox4.Enabled = True
         GroupBox2.Enabled = True
         CheckBox1.Checked = False
@@ -895,6 +894,7 @@ Public Class Form1
         RadioButton9.Checked = False
         RadioButton10.Checked = False
         RadioButton11.Checked = False
+        GroupBox1.Enabled = True
         CheckBox1.Enabled = True
         CheckBox2.Enabled = True
         CheckBox3.Enabled = True
