@@ -1,7 +1,4 @@
-Imports System.Collections.Generic
-Imports System.Diagnostics
 Imports System.IO
-Imports System.Linq
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
