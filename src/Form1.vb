@@ -191,13 +191,17 @@ Public Class Form1
                         m = 2
                         ' For ranges 50 and 100 the operands are drawn small and retried until the
                         ' product fits. DW1 = 50 gives 3..17 each (Int(Rnd*15)+3), and DW1 = 100
-                        ' gives 3..32. Factors 0, 1 and 2 never appear in this branch.
+                        ' gives 3..32. Factors 0, 1 and 2 never appear in this branch. Range 50
+                        ' has only 61 such products, so i counts the draws and after 10000 a
+                        ' repeat is taken rather than looping for ever on a 100-problem sheet.
                         If DW1 > 20 Then
+                            i = 0
                             Do
                                 Randomize()
                                 a = Int(Rnd() * DW1 * 0.3) + 3
                                 b = Int(Rnd() * DW1 * 0.3) + 3
-                            Loop Until wenti.Contains(Str(a) + " ×" + Str(b) + " = ") = False And a * b <= DW1
+                                i = i + 1
+                            Loop Until (wenti.Contains(Str(a) + " ×" + Str(b) + " = ") = False Or i > 10000) And a * b <= DW1
                                 If a > 9 Then
                                     j = 0
                                 Else
@@ -250,13 +254,16 @@ Public Class Form1
                         ' Division is generated backwards from a product. The dividend shown is
                         ' a*b, the divisor is a and the answer is b, so every problem divides
                         ' exactly. Here a and b are 3 or more; e.g. a = 4, b = 7 gives 28 ÷ 4 = 7
-                        ' at range 50.
+                        ' at range 50. Range 50 has only 61 such problems, so as for × a repeat
+                        ' is taken after 10000 draws.
                         If DW1 > 20 Then
+                            i = 0
                             Do
                                 Randomize()
                                 a = Int(Rnd() * DW1) + 3
                                 b = Int(Rnd() * DW1) + 3
-                            Loop Until wenti.Contains(Str(a * b) + " ÷" + Str(a) + " = ") = False And a * b <= DW1
+                                i = i + 1
+                            Loop Until (wenti.Contains(Str(a * b) + " ÷" + Str(a) + " = ") = False Or i > 10000) And a * b <= DW1
                                 ' j pads by the dividend a*b, k by the divisor a and n by the
                                 ' quotient b.
                                 If a * b > 9 Then

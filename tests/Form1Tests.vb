@@ -88,6 +88,27 @@ Public Class Form1Tests
                 Assert.InRange(Math.Max(it(0), it(1)), 0, 100)
             Next
         End Using
+        ' At 50以内 × alone or ÷ alone has only 61 problems with both numbers 3 or more, fewer
+        ' than the 100 asked for. Run on a thread of its own, so that a hang fails the test.
+        For Each box In {"CheckBox3", "CheckBox4"}
+            Dim failure As Exception = Nothing
+            Dim worker As New Threading.Thread(
+                Sub()
+                    Try
+                        Using f = NewForm()
+                            f.RadioButton3.Checked = True
+                            f.RadioButton6.Checked = True
+                            CType(f.GroupBox2.Controls(box), CheckBox).Checked = True
+                            MakeSheet(f, "50以内计算题 100道", 100)
+                        End Using
+                    Catch ex As Exception
+                        failure = ex
+                    End Try
+                End Sub) With {.IsBackground = True}
+            worker.Start()
+            Assert.True(worker.Join(60000), box & " alone at 50以内 never finishes 100道")
+            Assert.Null(failure)
+        Next
     End Sub
 
     <Fact>
