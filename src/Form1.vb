@@ -634,7 +634,7 @@ Public Class Form1
                             f = f + 1
                         Case 1
                             '乘法减法
-                            Do Until wenti.Contains(Str(a) + " ×" + Str(b) + " －" + Str(n) + " = ") = False And a * b - n >= 0
+                            Do Until wenti.Contains(Str(a) + " ×" + Str(b) + " －" + Str(n) + " = ") = False And a * b - n >= 0 And a * b - n <= DW1
                                 Randomize()
                                 a = Int(Rnd() * 10)
                                 b = Int(Rnd() * 10)
