@@ -415,7 +415,7 @@ Public Class Form1
                                         titext = titext + Space(j) + Str(a) + " ＋" + Space(k) + Str(b) + " －" + Space(m) + Str(c) + " = " + Space(7)
                                         DaAn = DaAn + Space(j) + Str(a) + " ＋" + Space(k) + Str(b) + " －" + Space(m) + Str(c) + " = " + Str(a + b - c) + Space(n)
                                     Else
-                                        If a + b + c > 9 Then
+                                        If a + b - c > 9 Then
                                             n = 4
                                         Else
                                             n = 5
@@ -454,7 +454,7 @@ Public Class Form1
                                     Else
                                         m = 0
                                     End If
-                                    If a + b + c > 9 Then
+                                    If a - b + c > 9 Then
                                         n = 4
                                     Else
                                         n = 5
@@ -496,7 +496,7 @@ Public Class Form1
                                         m = 0
                                     End If
                                     If DW1 > 10 Then
-                                        If a + b - c > 9 Then
+                                        If a - b - c > 9 Then
                                             n = 4
                                         Else
                                             n = 5
@@ -505,7 +505,7 @@ Public Class Form1
                                         titext = titext + Space(j) + Str(a) + " －" + Space(k) + Str(b) + " －" + Space(m) + Str(c) + " = " + Space(7)
                                         DaAn = DaAn + Space(j) + Str(a) + " －" + Space(k) + Str(b) + " －" + Space(m) + Str(c) + " = " + Str(a - b - c) + Space(n)
                                     Else
-                                        If a + b + c > 9 Then
+                                        If a - b - c > 9 Then
                                             n = 4
                                         Else
                                             n = 5
