@@ -869,7 +869,10 @@ Public Class Form1
         Dim PrintText As String = RichTextBox1.Text
         Dim Pn As Pen
         Pn = New Pen(Color.Blue, 2)
-        e.Graphics.DrawString(PrintText, New Font("宋体", 13), New Pen(Color.Black, 1).Brush, 30, 30)
+        Using PrintFont As New Font("宋体", 13)
+            e.Graphics.DrawString(PrintText, PrintFont, Brushes.Black, 30, 30)
+        End Using
+        Pn.Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
