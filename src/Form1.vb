@@ -4,12 +4,12 @@ Public Class Form1
     ''' Text of the answer sheet for the last generated set. Button4 shows it, and while it is shown
     ''' it is also what gets printed.
     ''' </summary>
-    Public Shadows DaAn As String
+    Public DaAn As String
     ''' <summary>
     ''' Text of the problem sheet, built in step with DaAn. Button5 and the end of Button1_Click put
     ''' it back in the text box.
     ''' </summary>
-    Public Shadows titext As String
+    Public titext As String
     ''' <summary>
     ''' Builds both sheets for the chosen range (DW1), count (DW2) and types. Any ticked operation
     ''' in box A takes precedence, and the B options are read only when no check box is ticked.
