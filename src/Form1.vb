@@ -866,13 +866,9 @@ Public Class Form1
     ''' the output is a single page.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim PrintText As String = RichTextBox1.Text
-        Dim Pn As Pen
-        Pn = New Pen(Color.Blue, 2)
         Using PrintFont As New Font("宋体", 13)
-            e.Graphics.DrawString(PrintText, PrintFont, Brushes.Black, 30, 30)
+            e.Graphics.DrawString(RichTextBox1.Text, PrintFont, Brushes.Black, 30, 30)
         End Using
-        Pn.Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
