@@ -28,7 +28,6 @@ Public Class Form1
         Dim a
         Dim b
         Dim c
-        Dim d
         Dim f
         Dim g
         Dim h
